@@ -1,0 +1,53 @@
+''' <summary>Jobs 8 to 12: the form's own device commands, answered by the stand-in device.</summary>
+Public Class DeviceCommands
+    Inherits OnTheLine
+
+    <Fact>
+    Public Sub TempShowsTheSecondReadingInDegrees()
+        Start()
+        Dim mark As Integer = Settled(Log0)
+        Ui(Sub() form.GetTemp.PerformClick())
+        Assert.Equal(CStr(25.5!), Ui(Function() form.TextBox8.Text))
+        Took(Log0, mark, "TEMP: 25.5 degrees", "TEMP: 25.5 degrees")
+    End Sub
+
+    <Fact>
+    Public Sub AutoReadsTheTemperatureEveryTwoSecondsOnlyWhileChecked()
+        Start()
+        Dim mark As Integer = Settled(Log0)
+        Threading.Thread.Sleep(2500)
+        Assert.Equal(mark, Log0.Count)
+        Ui(Sub() form.CheckBoxAutoTemp.Checked = True)
+        Assert.True(WaitFor(Function() Log0.Since(mark).Length >= 4, 5000))
+        Assert.Equal(CStr(25.5!), Ui(Function() form.TextBox8.Text))
+    End Sub
+
+    <Fact>
+    Public Sub GetModelRevShowsTheModelByteInBinary()
+        Start()
+        Ui(Sub() form.Button2.PerformClick())
+        Assert.Equal("101", Ui(Function() form.TextBox2.Text))
+    End Sub
+
+    <Fact>
+    Public Sub ToggleGatePolarityFlipsTheLevelAndTheLabelOnEachPress()
+        Start()
+        Ui(Sub() form.ButtonRead.PerformClick())
+        Assert.True(WaitFor(Function() Device0.Registers(2) = 255))
+        Assert.Equal("TOGGLE GATE POLARITY=H", Ui(Function() form.ButtonRead.Text))
+        Ui(Sub() form.ButtonRead.PerformClick())
+        Assert.True(WaitFor(Function() Device0.Registers(2) = 0))
+        Assert.Equal("TOGGLE GATE POLARITY=L", Ui(Function() form.ButtonRead.Text))
+    End Sub
+
+    <Fact>
+    Public Sub DownloadStoresTheInvertedIntensityAsTheDefault()
+        Start()
+        Dim mark As Integer = Settled(Log0)
+        Ui(Sub()
+               form.NumericUpDownGreen.Value = 200
+               form.Button1.PerformClick()
+           End Sub)
+        Took(Log0, mark, "DAC 2 1: 55, intensity 200", "SET register 1 = 55")
+    End Sub
+End Class
