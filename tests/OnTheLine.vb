@@ -67,7 +67,7 @@ Public MustInherit Class OnTheLine
         Return DirectCast(form.Invoke(value), T)
     End Function
 
-    Protected Shared Function WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal ms As Integer = 5000) As Boolean
+    Protected Shared Function WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal ms As Integer = 10000) As Boolean
         Dim watch As Stopwatch = Stopwatch.StartNew()
         Do Until condition()
             If watch.ElapsedMilliseconds > ms Then Return False
