@@ -10,7 +10,6 @@ Public Class Jobs
         Start()
         Ui(Sub()
                Assert.True(form.Visible)
-               Assert.Same(form, SOLA_SE2_Controller.My.MyProject.Forms.Form1_SOLA_SE2)
                Assert.Contains("/dev/ttyUSB0", form.ComboBoxComPort.Items.Cast(Of String)())
                Assert.True(form.SerialPort1.IsOpen)
                Assert.Equal("/dev/ttyUSB0", form.SerialPort1.PortName)

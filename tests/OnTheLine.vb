@@ -29,13 +29,22 @@ Public MustInherit Class OnTheLine
         Settings.WriteInt("Controls", "DemoSpeedMs", 1000)
     End Sub
 
-    ' Starts the program and waits until its start has reached the device on the saved port.
+    ' Starts the program and waits until its form is up and its start has reached the device on the
+    ' saved port. The test's thread touches no part of Windows Forms before that.
     Protected Sub Start(Optional ByVal log As Log = Nothing)
         If log Is Nothing Then log = Log0
         Dim mark As Integer = log.Count
+        Dim shown As New Threading.ManualResetEvent(False)
         Dim failure As Exception = Nothing
+        Dim started As EventHandler = Nothing
+        started = Sub(sender, e)
+                      RemoveHandler Application.Idle, started
+                      form = SOLA_SE2_Controller.My.MyProject.Forms.Form1_SOLA_SE2
+                      shown.Set()
+                  End Sub
         program = New Threading.Thread(Sub()
                                            Try
+                                               AddHandler Application.Idle, started
                                                SOLA_SE2_Controller.My.MyApplication.Main(New String() {})
                                            Catch e As Exception
                                                failure = e
@@ -43,8 +52,7 @@ Public MustInherit Class OnTheLine
                                        End Sub)
         program.SetApartmentState(Threading.ApartmentState.STA)
         program.Start()
-        Assert.True(WaitFor(Function() Application.OpenForms.Count > 0), "no window: " & If(failure Is Nothing, "program.IsAlive=" & program.IsAlive, failure.ToString()))
-        form = DirectCast(Application.OpenForms(0), Form1_SOLA_SE2)
+        Assert.True(shown.WaitOne(10000), "no window: " & If(failure Is Nothing, "", failure.ToString()))
         Assert.True(WaitFor(Function() log.Since(mark).Any(Function(line) line.StartsWith("DAC"))))
     End Sub
 
