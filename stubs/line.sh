@@ -19,7 +19,7 @@ until [ -e "$SOLA_SE2_LINE/device0" ] && [ -e "$SOLA_SE2_LINE/device1" ]; do sle
 export LD_PRELOAD="$SOLA_SE2_LINE/ptyshim.so"
 case "${1:-}" in
   test)
-    dotnet test tests "${@:2}" ;;
+    dotnet test tests ;;
   start)
     dotnet build src && dotnet build stubs/Device
     ini=src/bin/Debug/net48/SOLASE2Controller.ini

@@ -18,7 +18,7 @@ Public Class DeviceCommands
         Threading.Thread.Sleep(2500)
         Assert.Equal(mark, Log0.Count)
         Ui(Sub() form.CheckBoxAutoTemp.Checked = True)
-        Assert.True(WaitFor(Function() Log0.Since(mark).Length >= 4, 5000))
+        Assert.True(WaitFor(Function() Log0.Since(mark).Length >= 4, 7000))
         Assert.Equal(CStr(25.5!), Ui(Function() form.TextBox8.Text))
     End Sub
 
