@@ -4,8 +4,7 @@ Public Class DeviceCommands
 
     <Fact>
     Public Sub TempShowsTheSecondReadingInDegrees()
-        Start()
-        Dim mark As Integer = Settled(Log0)
+        Dim mark As Integer = Start()
         Ui(Sub() form.GetTemp.PerformClick())
         Assert.Equal(CStr(25.5!), Ui(Function() form.TextBox8.Text))
         Took(Log0, mark, "TEMP: 25.5 degrees", "TEMP: 25.5 degrees")
@@ -13,8 +12,7 @@ Public Class DeviceCommands
 
     <Fact>
     Public Sub AutoReadsTheTemperatureEveryTwoSecondsOnlyWhileChecked()
-        Start()
-        Dim mark As Integer = Settled(Log0)
+        Dim mark As Integer = Start()
         Threading.Thread.Sleep(2500)
         Assert.Equal(mark, Log0.Count)
         Ui(Sub() form.CheckBoxAutoTemp.Checked = True)
@@ -42,8 +40,7 @@ Public Class DeviceCommands
 
     <Fact>
     Public Sub DownloadStoresTheInvertedIntensityAsTheDefault()
-        Start()
-        Dim mark As Integer = Settled(Log0)
+        Dim mark As Integer = Start()
         Ui(Sub()
                form.NumericUpDownGreen.Value = 200
                form.Button1.PerformClick()

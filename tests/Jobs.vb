@@ -44,8 +44,7 @@ Public Class Jobs
 
     <Fact>
     Public Sub TrackBarAndNumberBoxStayInStepAndSendEachChange()
-        Start()
-        Dim mark As Integer = Settled(Log0)
+        Dim mark As Integer = Start()
         Ui(Sub() form.NumericUpDownGreen.Value = 200)
         Assert.Equal(200, Ui(Function() form.TrackBarGreen.Value))
         Ui(Sub()
@@ -59,8 +58,7 @@ Public Class Jobs
 
     <Fact>
     Public Sub PresetButtonsSendTheirIntensities()
-        Start()
-        Dim mark As Integer = Settled(Log0)
+        Dim mark As Integer = Start()
         Ui(Sub()
                form.ButtonDacMax.PerformClick()
                form.ButtonDacMin.PerformClick()
@@ -74,8 +72,7 @@ Public Class Jobs
 
     <Fact>
     Public Sub OnOffTogglesTheLedAndTheButtonColour()
-        Start()
-        Dim mark As Integer = Settled(Log0)
+        Dim mark As Integer = Start()
         Ui(Sub() form.ButtonGreen.PerformClick())
         Assert.Equal(Color.FloralWhite, Ui(Function() form.ButtonGreen.BackColor))
         Ui(Sub() form.ButtonGreen.PerformClick())

@@ -30,8 +30,9 @@ Public MustInherit Class OnTheLine
     End Sub
 
     ' Starts the program and waits until its form is up and its start has reached the device on the
-    ' saved port. The test's thread touches no part of Windows Forms before that.
-    Protected Sub Start(Optional ByVal log As Log = Nothing)
+    ' saved port; gives the device's line count then. The test's thread touches no part of Windows
+    ' Forms before that.
+    Protected Function Start(Optional ByVal log As Log = Nothing) As Integer
         If log Is Nothing Then log = Log0
         Dim mark As Integer = log.Count
         Dim shown As New Threading.ManualResetEvent(False)
@@ -54,7 +55,8 @@ Public MustInherit Class OnTheLine
         program.Start()
         Assert.True(shown.WaitOne(10000), "no window: " & If(failure Is Nothing, "", failure.ToString()))
         Assert.True(WaitFor(Function() log.Since(mark).Any(Function(line) line.StartsWith("DAC"))))
-    End Sub
+        Return Settled(log)
+    End Function
 
     ' Closes the program as a user does and waits until it has ended.
     Protected Sub Close()

@@ -19,8 +19,7 @@ Public Class Rules
 
     <Fact>
     Public Sub TheDacTableSendsEachIntensityInverted()
-        Start()
-        Dim mark As Integer = Settled(Log0)
+        Dim mark As Integer = Start()
         Ui(Sub()
                Dim reg As New LLEReg_SOLA_SE2
                reg.LoadDacTables()
@@ -33,8 +32,7 @@ Public Class Rules
 
     <Fact>
     Public Sub GpioBitsAreSetAndClearedWithoutTouchingTheOthers()
-        Start()
-        Dim mark As Integer = Settled(Log0)
+        Dim mark As Integer = Start()
         Ui(Sub()
                Dim reg As New LLEReg_SOLA_SE2
                reg.EnableGPIOBits(CType(2, LLEReg_SOLA_SE2.GpioBits), True)
@@ -47,8 +45,7 @@ Public Class Rules
 
     <Fact>
     Public Sub NothingIsSentWhileThePortIsClosed()
-        Start()
-        Dim mark As Integer = Settled(Log0)
+        Dim mark As Integer = Start()
         Ui(Sub()
                form.SerialPort1.Close()
                form.ButtonDacMax.PerformClick()
