@@ -1,6 +1,7 @@
 ''' <summary>
 ''' Form for one serial light source. Every frame it sends starts with "S" and ends with &amp;H50. A
-''' read waits up to ReadTimeout (2000 ms) and throws TimeoutException if the device stays silent.
+''' read waits up to ReadTimeout (2000 ms) and throws TimeoutException if the device stays silent;
+''' the form shows that exception's message.
 ''' </summary>
 Public Class Form1_SOLA_SE2
     Dim lleReg As New LLEReg_SOLA_SE2
@@ -213,22 +214,26 @@ Public Class Form1_SOLA_SE2
         ' The first two reply bytes are read and dropped. The same command is then sent again, and
         ' only the second reply is decoded. The reads must stay in step with the reply length, or
         ' later reads pick up leftover bytes.
-        SerialPort1.Write(commands, 0, commands.Length)
-        SerialPort1.ReadByte()
-        SerialPort1.ReadByte()
-        SerialPort1.Write(commands, 0, commands.Length)
+        Try
+            SerialPort1.Write(commands, 0, commands.Length)
+            SerialPort1.ReadByte()
+            SerialPort1.ReadByte()
+            SerialPort1.Write(commands, 0, commands.Length)
 
-        Dim rx_byte1, rx_byte2 As Byte
+            Dim rx_byte1, rx_byte2 As Byte
 
-        Dim temp As Single
-        rx_byte1 = SerialPort1.ReadByte
-        rx_byte2 = SerialPort1.ReadByte
+            Dim temp As Single
+            rx_byte1 = SerialPort1.ReadByte
+            rx_byte2 = SerialPort1.ReadByte
 
-        ' Worked example: bytes 25 and 128 give ((25*16 + 128/16)/2)*0.125 = (408/2)*0.125 = 25.5.
-        ' The / on the second byte is floating division, so its fraction is kept.
-        temp = CSng((((rx_byte1 * 16) + rx_byte2 / 16) / 2) * 0.125)
+            ' Worked example: bytes 25 and 128 give ((25*16 + 128/16)/2)*0.125 = (408/2)*0.125 = 25.5.
+            ' The / on the second byte is floating division, so its fraction is kept.
+            temp = CSng((((rx_byte1 * 16) + rx_byte2 / 16) / 2) * 0.125)
 
-        TextBox8.Text = CStr(temp)
+            TextBox8.Text = CStr(temp)
+        Catch ex As TimeoutException
+            MsgBox(ex.Message)
+        End Try
     End Sub
 
     ''' <summary>
@@ -243,20 +248,26 @@ Public Class Form1_SOLA_SE2
             commands(2) = &H2
             commands(3) = &H50
 
-            SerialPort1.Write(commands, 0, commands.Length)
-            SerialPort1.ReadByte()
-            SerialPort1.ReadByte()
-            SerialPort1.Write(commands, 0, commands.Length)
+            Try
+                SerialPort1.Write(commands, 0, commands.Length)
+                SerialPort1.ReadByte()
+                SerialPort1.ReadByte()
+                SerialPort1.Write(commands, 0, commands.Length)
 
-            Dim rx_byte1, rx_byte2 As Byte
+                Dim rx_byte1, rx_byte2 As Byte
 
-            Dim temp As Single
-            rx_byte1 = SerialPort1.ReadByte
-            rx_byte2 = SerialPort1.ReadByte
+                Dim temp As Single
+                rx_byte1 = SerialPort1.ReadByte
+                rx_byte2 = SerialPort1.ReadByte
 
-            temp = CSng((((rx_byte1 * 16) + rx_byte2 / 16) / 2) * 0.125)
+                temp = CSng((((rx_byte1 * 16) + rx_byte2 / 16) / 2) * 0.125)
 
-            TextBox8.Text = CStr(temp)
+                TextBox8.Text = CStr(temp)
+            Catch ex As TimeoutException
+                ' Polling stops at the first timeout, so a silent device is reported once.
+                CheckBoxAutoTemp.Checked = False
+                MsgBox(ex.Message)
+            End Try
         Else
 
         End If
@@ -290,15 +301,19 @@ Public Class Form1_SOLA_SE2
         Dim ACK, rx_byte1 As Byte
         Dim s1 As String
 
-        rx_byte1 = SerialPort1.ReadByte
-        System.Threading.Thread.Sleep(10)
-        ' The second byte is read only to empty the reply; its value is not used.
-        ACK = SerialPort1.ReadByte
-        System.Threading.Thread.Sleep(10)
+        Try
+            rx_byte1 = SerialPort1.ReadByte
+            System.Threading.Thread.Sleep(10)
+            ' The second byte is read only to empty the reply; its value is not used.
+            ACK = SerialPort1.ReadByte
+            System.Threading.Thread.Sleep(10)
 
-        ' Binary text has no leading zeros, so 5 shows as "101".
-        s1 = Convert.ToString(rx_byte1, 2)
-        TextBox2.Text = s1
+            ' Binary text has no leading zeros, so 5 shows as "101".
+            s1 = Convert.ToString(rx_byte1, 2)
+            TextBox2.Text = s1
+        Catch ex As TimeoutException
+            MsgBox(ex.Message)
+        End Try
     End Sub
 
     Private Sub ButtonRead_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonRead.Click
@@ -328,28 +343,32 @@ Public Class Form1_SOLA_SE2
         Dim ACK, rx_byte1 As Byte
         Dim s1 As String
 
-        rx_byte1 = SerialPort1.ReadByte
-        System.Threading.Thread.Sleep(5)
-        ' This byte only empties the reply; the polarity decision below rests on it.
-        ACK = SerialPort1.ReadByte
-        System.Threading.Thread.Sleep(5)
-        s1 = Convert.ToString(rx_byte1, 2)    ' No longer displaying binary value
+        Try
+            rx_byte1 = SerialPort1.ReadByte
+            System.Threading.Thread.Sleep(5)
+            ' This byte only empties the reply; the polarity decision below rests on it.
+            ACK = SerialPort1.ReadByte
+            System.Threading.Thread.Sleep(5)
+            s1 = Convert.ToString(rx_byte1, 2)    ' No longer displaying binary value
 
-        ' The second reply byte holds the current polarity. 255 is answered by writing 0, and 0 by
-        ' writing &HFF. The button label shows the new level. Any other value changes neither
-        ' polarity nor label.
-        If ACK = 255 Then
-            Call OpenPort()
-            System.Threading.Thread.Sleep(10)
-            SerialPort1.Write(setcommand0, 0, setcommand0.Length)
-            ButtonRead.Text = "TOGGLE GATE POLARITY=L"
-        End If
-        If ACK = 0 Then
-            Call OpenPort()
-            System.Threading.Thread.Sleep(10)
-            SerialPort1.Write(setcommand1, 0, setcommand1.Length)
-            ButtonRead.Text = "TOGGLE GATE POLARITY=H"
-        End If
+            ' The second reply byte holds the current polarity. 255 is answered by writing 0, and 0 by
+            ' writing &HFF. The button label shows the new level. Any other value changes neither
+            ' polarity nor label.
+            If ACK = 255 Then
+                Call OpenPort()
+                System.Threading.Thread.Sleep(10)
+                SerialPort1.Write(setcommand0, 0, setcommand0.Length)
+                ButtonRead.Text = "TOGGLE GATE POLARITY=L"
+            End If
+            If ACK = 0 Then
+                Call OpenPort()
+                System.Threading.Thread.Sleep(10)
+                SerialPort1.Write(setcommand1, 0, setcommand1.Length)
+                ButtonRead.Text = "TOGGLE GATE POLARITY=H"
+            End If
+        Catch ex As TimeoutException
+            MsgBox(ex.Message)
+        End Try
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click

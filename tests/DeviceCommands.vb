@@ -21,6 +21,27 @@ Public Class DeviceCommands
     End Sub
 
     <Fact>
+    Public Sub ASilentDeviceGivesOneMessageForEachReadAndStopsAuto()
+        Start()
+        Device0.Silent = True
+        Try
+            For Each button As Button In {form.GetTemp, form.Button2, form.ButtonRead}
+                form.BeginInvoke(New Action(AddressOf button.PerformClick))
+                Assert.True(CloseMessage(), button.Text)
+            Next
+            Assert.Equal("TOGGLE GATE POLARITY=", Ui(Function() form.ButtonRead.Text))
+            Ui(Sub() form.CheckBoxAutoTemp.Checked = True)
+            Assert.True(CloseMessage(), "AUTO")
+            Assert.False(Ui(Function() form.CheckBoxAutoTemp.Checked))
+            Dim polled As Integer = Settled(Log0)
+            Threading.Thread.Sleep(4500)
+            Assert.Equal(polled, Log0.Count)
+        Finally
+            Device0.Silent = False
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub GetModelRevShowsTheModelByteInBinary()
         Start()
         Ui(Sub() form.Button2.PerformClick())

@@ -77,6 +77,18 @@ Public MustInherit Class OnTheLine
         Return DirectCast(form.Invoke(value), T)
     End Function
 
+    ' Waits for a message box on the program's thread and closes it. False when none comes, or
+    ' the program has ended.
+    Protected Function CloseMessage() As Boolean
+        Return WaitFor(Function()
+                           Dim asked As IAsyncResult = form.BeginInvoke(New Func(Of Form)(Function() Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f IsNot form)))
+                           If Not asked.AsyncWaitHandle.WaitOne(1000) Then Return False
+                           Dim box As Form = DirectCast(form.EndInvoke(asked), Form)
+                           If box IsNot Nothing Then form.BeginInvoke(New Action(AddressOf box.Close))
+                           Return box IsNot Nothing
+                       End Function)
+    End Function
+
     Protected Shared Function WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal ms As Integer = 10000) As Boolean
         Dim watch As Stopwatch = Stopwatch.StartNew()
         Do Until condition()

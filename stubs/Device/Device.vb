@@ -8,6 +8,7 @@ Public Class Device
     Public Intensity As Integer
     Public Gpio As Byte  ' bit 1: the LED
     Public ReadOnly Registers(255) As Byte  ' 1: the default intensity, inverted; 2: the gate polarity
+    Public Silent As Boolean  ' takes frames but answers none, as a device that is off
     ReadOnly port As IO.Ports.SerialPort
     ReadOnly temperature As Double
     ReadOnly model As Byte
@@ -74,6 +75,7 @@ Public Class Device
     End Function
 
     Sub Answer(ByVal ParamArray reply() As Byte)
+        If Silent Then Exit Sub
         port.Write(reply, 0, reply.Length)
     End Sub
 
