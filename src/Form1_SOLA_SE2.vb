@@ -28,7 +28,8 @@ Public Class Form1_SOLA_SE2
     End Sub
 
     Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Call SaveSettings()
+        ' With no port listed, the start closes the form before LoadSettings: nothing to save then.
+        If ComboBoxComPort.Items.Count > 0 Then Call SaveSettings()
     End Sub
 
     Private Sub ConfigureComPort()
