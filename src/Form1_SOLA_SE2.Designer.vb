@@ -28,7 +28,7 @@ Partial Class Form1_SOLA_SE2
         Me.ComboBoxComPort = New System.Windows.Forms.ComboBox
         Me.ButtonInit = New System.Windows.Forms.Button
         Me.CheckBoxAutoTemp = New System.Windows.Forms.CheckBox
-        Me.TextBox8 = New System.Windows.Forms.TextBox
+        Me.TextBoxTemp = New System.Windows.Forms.TextBox
         Me.GetTemp = New System.Windows.Forms.Button
         Me.NumericUpDownGreen = New System.Windows.Forms.NumericUpDown
         Me.ButtonGreen = New System.Windows.Forms.Button
@@ -36,7 +36,7 @@ Partial Class Form1_SOLA_SE2
         Me.TextBox4 = New System.Windows.Forms.TextBox
         Me.TextBox1 = New System.Windows.Forms.TextBox
         Me.groupMode = New System.Windows.Forms.GroupBox
-        Me.NumericUpDown1 = New System.Windows.Forms.NumericUpDown
+        Me.NumericUpDownOffTime = New System.Windows.Forms.NumericUpDown
         Me.Label2 = New System.Windows.Forms.Label
         Me.RadioButtonDemoOff = New System.Windows.Forms.RadioButton
         Me.RadioButtonDemoOn = New System.Windows.Forms.RadioButton
@@ -47,19 +47,19 @@ Partial Class Form1_SOLA_SE2
         Me.ButtonDacMax = New System.Windows.Forms.Button
         Me.ButtonDacMin = New System.Windows.Forms.Button
         Me.SerialPort1 = New System.IO.Ports.SerialPort(Me.components)
-        Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
-        Me.Timer2 = New System.Windows.Forms.Timer(Me.components)
-        Me.Timer3 = New System.Windows.Forms.Timer(Me.components)
-        Me.TextBox2 = New System.Windows.Forms.TextBox
-        Me.ButtonRead = New System.Windows.Forms.Button
+        Me.TimerOnTime = New System.Windows.Forms.Timer(Me.components)
+        Me.TimerAutoTemp = New System.Windows.Forms.Timer(Me.components)
+        Me.TimerOffTime = New System.Windows.Forms.Timer(Me.components)
+        Me.TextBoxModelRev = New System.Windows.Forms.TextBox
+        Me.ButtonTogglePolarity = New System.Windows.Forms.Button
         Me.PictureBox6 = New System.Windows.Forms.PictureBox
-        Me.Button1 = New System.Windows.Forms.Button
-        Me.Button2 = New System.Windows.Forms.Button
+        Me.ButtonDownloadDefault = New System.Windows.Forms.Button
+        Me.ButtonGetModelRev = New System.Windows.Forms.Button
         CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.NumericUpDownGreen, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.TrackBarGreen, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.groupMode.SuspendLayout()
-        CType(Me.NumericUpDown1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.NumericUpDownOffTime, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.NumericUpDownDemoSpeed, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.PictureBox6, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
@@ -110,18 +110,18 @@ Partial Class Form1_SOLA_SE2
         Me.CheckBoxAutoTemp.Text = "AUTO"
         Me.CheckBoxAutoTemp.UseVisualStyleBackColor = True
         '
-        'TextBox8
+        'TextBoxTemp
         '
-        Me.TextBox8.BackColor = System.Drawing.Color.FromArgb(CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
-        Me.TextBox8.BorderStyle = System.Windows.Forms.BorderStyle.None
-        Me.TextBox8.Font = New System.Drawing.Font("Arial Narrow", 16.2!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.TextBox8.Location = New System.Drawing.Point(41, 121)
-        Me.TextBox8.Margin = New System.Windows.Forms.Padding(3, 2, 3, 2)
-        Me.TextBox8.Multiline = True
-        Me.TextBox8.Name = "TextBox8"
-        Me.TextBox8.Size = New System.Drawing.Size(59, 37)
-        Me.TextBox8.TabIndex = 52
-        Me.TextBox8.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.TextBoxTemp.BackColor = System.Drawing.Color.FromArgb(CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
+        Me.TextBoxTemp.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.TextBoxTemp.Font = New System.Drawing.Font("Arial Narrow", 16.2!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.TextBoxTemp.Location = New System.Drawing.Point(41, 121)
+        Me.TextBoxTemp.Margin = New System.Windows.Forms.Padding(3, 2, 3, 2)
+        Me.TextBoxTemp.Multiline = True
+        Me.TextBoxTemp.Name = "TextBoxTemp"
+        Me.TextBoxTemp.Size = New System.Drawing.Size(59, 37)
+        Me.TextBoxTemp.TabIndex = 52
+        Me.TextBoxTemp.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
         'GetTemp
         '
@@ -199,7 +199,7 @@ Partial Class Form1_SOLA_SE2
         'groupMode
         '
         Me.groupMode.BackColor = System.Drawing.Color.FromArgb(CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
-        Me.groupMode.Controls.Add(Me.NumericUpDown1)
+        Me.groupMode.Controls.Add(Me.NumericUpDownOffTime)
         Me.groupMode.Controls.Add(Me.Label2)
         Me.groupMode.Controls.Add(Me.RadioButtonDemoOff)
         Me.groupMode.Controls.Add(Me.RadioButtonDemoOn)
@@ -215,19 +215,19 @@ Partial Class Form1_SOLA_SE2
         Me.groupMode.TabStop = False
         Me.groupMode.Text = "Auto ON/OFF"
         '
-        'NumericUpDown1
+        'NumericUpDownOffTime
         '
-        Me.NumericUpDown1.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.8!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.NumericUpDown1.Increment = New Decimal(New Integer() {100, 0, 0, 0})
-        Me.NumericUpDown1.Location = New System.Drawing.Point(16, 119)
-        Me.NumericUpDown1.Margin = New System.Windows.Forms.Padding(4, 2, 4, 2)
-        Me.NumericUpDown1.Maximum = New Decimal(New Integer() {3600000, 0, 0, 0})
-        Me.NumericUpDown1.Minimum = New Decimal(New Integer() {10, 0, 0, 0})
-        Me.NumericUpDown1.Name = "NumericUpDown1"
-        Me.NumericUpDown1.Size = New System.Drawing.Size(79, 22)
-        Me.NumericUpDown1.TabIndex = 9
-        Me.NumericUpDown1.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
-        Me.NumericUpDown1.Value = New Decimal(New Integer() {1000, 0, 0, 0})
+        Me.NumericUpDownOffTime.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.8!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.NumericUpDownOffTime.Increment = New Decimal(New Integer() {100, 0, 0, 0})
+        Me.NumericUpDownOffTime.Location = New System.Drawing.Point(16, 119)
+        Me.NumericUpDownOffTime.Margin = New System.Windows.Forms.Padding(4, 2, 4, 2)
+        Me.NumericUpDownOffTime.Maximum = New Decimal(New Integer() {3600000, 0, 0, 0})
+        Me.NumericUpDownOffTime.Minimum = New Decimal(New Integer() {10, 0, 0, 0})
+        Me.NumericUpDownOffTime.Name = "NumericUpDownOffTime"
+        Me.NumericUpDownOffTime.Size = New System.Drawing.Size(79, 22)
+        Me.NumericUpDownOffTime.TabIndex = 9
+        Me.NumericUpDownOffTime.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.NumericUpDownOffTime.Value = New Decimal(New Integer() {1000, 0, 0, 0})
         '
         'Label2
         '
@@ -331,38 +331,38 @@ Partial Class Form1_SOLA_SE2
         '
         Me.SerialPort1.ReadTimeout = 2000
         '
-        'Timer2
+        'TimerAutoTemp
         '
-        Me.Timer2.Enabled = True
-        Me.Timer2.Interval = 2000
+        Me.TimerAutoTemp.Enabled = True
+        Me.TimerAutoTemp.Interval = 2000
         '
-        'Timer3
+        'TimerOffTime
         '
-        Me.Timer3.Enabled = True
+        Me.TimerOffTime.Enabled = True
         '
-        'TextBox2
+        'TextBoxModelRev
         '
-        Me.TextBox2.BackColor = System.Drawing.Color.FromArgb(CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
-        Me.TextBox2.BorderStyle = System.Windows.Forms.BorderStyle.None
-        Me.TextBox2.Font = New System.Drawing.Font("Arial Narrow", 10.2!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.TextBox2.Location = New System.Drawing.Point(307, 121)
-        Me.TextBox2.Margin = New System.Windows.Forms.Padding(3, 2, 3, 2)
-        Me.TextBox2.Multiline = True
-        Me.TextBox2.Name = "TextBox2"
-        Me.TextBox2.Size = New System.Drawing.Size(84, 23)
-        Me.TextBox2.TabIndex = 106
-        Me.TextBox2.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.TextBoxModelRev.BackColor = System.Drawing.Color.FromArgb(CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
+        Me.TextBoxModelRev.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.TextBoxModelRev.Font = New System.Drawing.Font("Arial Narrow", 10.2!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.TextBoxModelRev.Location = New System.Drawing.Point(307, 121)
+        Me.TextBoxModelRev.Margin = New System.Windows.Forms.Padding(3, 2, 3, 2)
+        Me.TextBoxModelRev.Multiline = True
+        Me.TextBoxModelRev.Name = "TextBoxModelRev"
+        Me.TextBoxModelRev.Size = New System.Drawing.Size(84, 23)
+        Me.TextBoxModelRev.TabIndex = 106
+        Me.TextBoxModelRev.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
-        'ButtonRead
+        'ButtonTogglePolarity
         '
-        Me.ButtonRead.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.ButtonRead.Location = New System.Drawing.Point(307, 310)
-        Me.ButtonRead.Margin = New System.Windows.Forms.Padding(4, 2, 4, 2)
-        Me.ButtonRead.Name = "ButtonRead"
-        Me.ButtonRead.Size = New System.Drawing.Size(85, 50)
-        Me.ButtonRead.TabIndex = 107
-        Me.ButtonRead.Text = "TOGGLE GATE POLARITY="
-        Me.ButtonRead.UseVisualStyleBackColor = True
+        Me.ButtonTogglePolarity.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ButtonTogglePolarity.Location = New System.Drawing.Point(307, 310)
+        Me.ButtonTogglePolarity.Margin = New System.Windows.Forms.Padding(4, 2, 4, 2)
+        Me.ButtonTogglePolarity.Name = "ButtonTogglePolarity"
+        Me.ButtonTogglePolarity.Size = New System.Drawing.Size(85, 50)
+        Me.ButtonTogglePolarity.TabIndex = 107
+        Me.ButtonTogglePolarity.Text = "TOGGLE GATE POLARITY="
+        Me.ButtonTogglePolarity.UseVisualStyleBackColor = True
         '
         'PictureBox6
         '
@@ -375,27 +375,27 @@ Partial Class Form1_SOLA_SE2
         Me.PictureBox6.TabIndex = 105
         Me.PictureBox6.TabStop = False
         '
-        'Button1
+        'ButtonDownloadDefault
         '
-        Me.Button1.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Button1.Location = New System.Drawing.Point(307, 249)
-        Me.Button1.Margin = New System.Windows.Forms.Padding(4, 2, 4, 2)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(85, 50)
-        Me.Button1.TabIndex = 108
-        Me.Button1.Text = "DOWNLOAD PRESENT AS DEFAULT"
-        Me.Button1.UseVisualStyleBackColor = True
+        Me.ButtonDownloadDefault.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ButtonDownloadDefault.Location = New System.Drawing.Point(307, 249)
+        Me.ButtonDownloadDefault.Margin = New System.Windows.Forms.Padding(4, 2, 4, 2)
+        Me.ButtonDownloadDefault.Name = "ButtonDownloadDefault"
+        Me.ButtonDownloadDefault.Size = New System.Drawing.Size(85, 50)
+        Me.ButtonDownloadDefault.TabIndex = 108
+        Me.ButtonDownloadDefault.Text = "DOWNLOAD PRESENT AS DEFAULT"
+        Me.ButtonDownloadDefault.UseVisualStyleBackColor = True
         '
-        'Button2
+        'ButtonGetModelRev
         '
-        Me.Button2.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Button2.Location = New System.Drawing.Point(307, 74)
-        Me.Button2.Margin = New System.Windows.Forms.Padding(4, 3, 4, 3)
-        Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(85, 45)
-        Me.Button2.TabIndex = 109
-        Me.Button2.Text = "GET MODEL/REV"
-        Me.Button2.UseVisualStyleBackColor = True
+        Me.ButtonGetModelRev.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ButtonGetModelRev.Location = New System.Drawing.Point(307, 74)
+        Me.ButtonGetModelRev.Margin = New System.Windows.Forms.Padding(4, 3, 4, 3)
+        Me.ButtonGetModelRev.Name = "ButtonGetModelRev"
+        Me.ButtonGetModelRev.Size = New System.Drawing.Size(85, 45)
+        Me.ButtonGetModelRev.TabIndex = 109
+        Me.ButtonGetModelRev.Text = "GET MODEL/REV"
+        Me.ButtonGetModelRev.UseVisualStyleBackColor = True
         '
         'Form1_SOLA_SE2
         '
@@ -403,10 +403,10 @@ Partial Class Form1_SOLA_SE2
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.Color.FromArgb(CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
         Me.ClientSize = New System.Drawing.Size(403, 375)
-        Me.Controls.Add(Me.Button2)
-        Me.Controls.Add(Me.Button1)
-        Me.Controls.Add(Me.ButtonRead)
-        Me.Controls.Add(Me.TextBox2)
+        Me.Controls.Add(Me.ButtonGetModelRev)
+        Me.Controls.Add(Me.ButtonDownloadDefault)
+        Me.Controls.Add(Me.ButtonTogglePolarity)
+        Me.Controls.Add(Me.TextBoxModelRev)
         Me.Controls.Add(Me.PictureBox6)
         Me.Controls.Add(Me.ButtonGreen)
         Me.Controls.Add(Me.ButtonDacMid)
@@ -419,7 +419,7 @@ Partial Class Form1_SOLA_SE2
         Me.Controls.Add(Me.NumericUpDownGreen)
         Me.Controls.Add(Me.TrackBarGreen)
         Me.Controls.Add(Me.CheckBoxAutoTemp)
-        Me.Controls.Add(Me.TextBox8)
+        Me.Controls.Add(Me.TextBoxTemp)
         Me.Controls.Add(Me.GetTemp)
         Me.Controls.Add(Me.ButtonInit)
         Me.Controls.Add(Me.ComboBoxComPort)
@@ -432,7 +432,7 @@ Partial Class Form1_SOLA_SE2
         CType(Me.TrackBarGreen, System.ComponentModel.ISupportInitialize).EndInit()
         Me.groupMode.ResumeLayout(False)
         Me.groupMode.PerformLayout()
-        CType(Me.NumericUpDown1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.NumericUpDownOffTime, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.NumericUpDownDemoSpeed, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.PictureBox6, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
@@ -443,7 +443,7 @@ Partial Class Form1_SOLA_SE2
     Friend WithEvents ComboBoxComPort As System.Windows.Forms.ComboBox
     Friend WithEvents ButtonInit As System.Windows.Forms.Button
     Friend WithEvents CheckBoxAutoTemp As System.Windows.Forms.CheckBox
-    Friend WithEvents TextBox8 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBoxTemp As System.Windows.Forms.TextBox
     Friend WithEvents GetTemp As System.Windows.Forms.Button
     Friend WithEvents NumericUpDownGreen As System.Windows.Forms.NumericUpDown
     Friend WithEvents ButtonGreen As System.Windows.Forms.Button
@@ -460,15 +460,15 @@ Partial Class Form1_SOLA_SE2
     Friend WithEvents ButtonDacMax As System.Windows.Forms.Button
     Friend WithEvents ButtonDacMin As System.Windows.Forms.Button
     Friend WithEvents SerialPort1 As System.IO.Ports.SerialPort
-    Friend WithEvents Timer1 As System.Windows.Forms.Timer
-    Friend WithEvents Timer2 As System.Windows.Forms.Timer
-    Friend WithEvents Timer3 As System.Windows.Forms.Timer
-    Friend WithEvents NumericUpDown1 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents TimerOnTime As System.Windows.Forms.Timer
+    Friend WithEvents TimerAutoTemp As System.Windows.Forms.Timer
+    Friend WithEvents TimerOffTime As System.Windows.Forms.Timer
+    Friend WithEvents NumericUpDownOffTime As System.Windows.Forms.NumericUpDown
     Friend WithEvents Label2 As System.Windows.Forms.Label
-    Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
-    Friend WithEvents ButtonRead As System.Windows.Forms.Button
+    Friend WithEvents TextBoxModelRev As System.Windows.Forms.TextBox
+    Friend WithEvents ButtonTogglePolarity As System.Windows.Forms.Button
     Friend WithEvents PictureBox6 As System.Windows.Forms.PictureBox
-    Friend WithEvents Button1 As System.Windows.Forms.Button
-    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents ButtonDownloadDefault As System.Windows.Forms.Button
+    Friend WithEvents ButtonGetModelRev As System.Windows.Forms.Button
 
 End Class

@@ -23,8 +23,8 @@ Public Class Form1_SOLA_SE2
 
         ' Set demo settings
         Call LoadSettings()
-        Timer1.Interval = Convert.ToInt32(NumericUpDownDemoSpeed.Value)
-        Timer3.Interval = Convert.ToInt32(NumericUpDown1.Value)
+        TimerOnTime.Interval = Convert.ToInt32(NumericUpDownDemoSpeed.Value)
+        TimerOffTime.Interval = Convert.ToInt32(NumericUpDownOffTime.Value)
     End Sub
 
     Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
@@ -138,32 +138,32 @@ Public Class Form1_SOLA_SE2
 
     Private Sub RadioButtonDemo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButtonDemoOn.Click
         EnableAllControls(True)
-        Timer1.Interval = Convert.ToInt32(NumericUpDownDemoSpeed.Value)
-        Timer3.Interval = Convert.ToInt32(NumericUpDown1.Value)
+        TimerOnTime.Interval = Convert.ToInt32(NumericUpDownDemoSpeed.Value)
+        TimerOffTime.Interval = Convert.ToInt32(NumericUpDownOffTime.Value)
 
-        Timer1.Start()
+        TimerOnTime.Start()
     End Sub
 
     ''' <summary>
-    ''' On and off phases alternate. Timer1 (ON TIME) switches the LED off and starts Timer3. Timer3
-    ''' (OFF TIME) switches it back on and starts Timer1.
+    ''' On and off phases alternate. TimerOnTime switches the LED off and starts TimerOffTime.
+    ''' TimerOffTime switches it back on and starts TimerOnTime.
     ''' </summary>
-    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        Timer3.Start()
-        Timer1.Enabled = True
+    Private Sub TimerOnTime_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerOnTime.Tick
+        TimerOffTime.Start()
+        TimerOnTime.Enabled = True
         EnableGreen(False)
-        Timer1.Stop()
+        TimerOnTime.Stop()
     End Sub
 
-    Private Sub Timer3_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer3.Tick
-        Timer1.Start()
-        Timer3.Enabled = True
+    Private Sub TimerOffTime_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerOffTime.Tick
+        TimerOnTime.Start()
+        TimerOffTime.Enabled = True
         EnableGreen(True)
-        Timer3.Stop()
+        TimerOffTime.Stop()
     End Sub
 
     Private Sub NumericUpDownDemoSpeed_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDownDemoSpeed.ValueChanged
-        Timer1.Interval = Convert.ToInt32(NumericUpDownDemoSpeed.Value)
+        TimerOnTime.Interval = Convert.ToInt32(NumericUpDownDemoSpeed.Value)
     End Sub
 
     ''' <summary>
@@ -172,14 +172,14 @@ Public Class Form1_SOLA_SE2
     Private Sub RadioButtonDemoOn_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButtonDemoOn.CheckedChanged
         EnableAllControls(True)
         EnableGreen(True)
-        Timer1.Start()
+        TimerOnTime.Start()
     End Sub
 
     Private Sub RadioButtonDemoOff_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButtonDemoOff.CheckedChanged
         EnableGreen(False)
         EnableAllControls(True)
-        Timer1.Stop()
-        Timer3.Stop()
+        TimerOnTime.Stop()
+        TimerOffTime.Stop()
     End Sub
 
     Private Sub ButtonDacMin_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonDacMin.Click
@@ -231,7 +231,7 @@ Public Class Form1_SOLA_SE2
             ' The / on the second byte is floating division, so its fraction is kept.
             temp = CSng((((rx_byte1 * 16) + rx_byte2 / 16) / 2) * 0.125)
 
-            TextBox8.Text = CStr(temp)
+            TextBoxTemp.Text = CStr(temp)
         Catch ex As TimeoutException
             MsgBox(ex.Message)
         End Try
@@ -241,7 +241,7 @@ Public Class Form1_SOLA_SE2
     ''' Polls every 2000 ms, but only while AUTO is checked. It runs on the UI thread, so the form
     ''' stops responding until the reads finish or time out.
     ''' </summary>
-    Private Sub Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer2.Tick
+    Private Sub TimerAutoTemp_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerAutoTemp.Tick
         If CheckBoxAutoTemp.CheckState = CheckState.Checked Then
             Dim commands(3) As Byte
             commands(0) = Asc("S")
@@ -263,7 +263,7 @@ Public Class Form1_SOLA_SE2
 
                 temp = CSng((((rx_byte1 * 16) + rx_byte2 / 16) / 2) * 0.125)
 
-                TextBox8.Text = CStr(temp)
+                TextBoxTemp.Text = CStr(temp)
             Catch ex As TimeoutException
                 ' Polling stops at the first timeout, so a silent device is reported once.
                 CheckBoxAutoTemp.Checked = False
@@ -285,11 +285,11 @@ Public Class Form1_SOLA_SE2
         lleReg.EnableGPIOBits(LLEReg_SOLA_SE2.GpioBits.gbGreen, bGreenOn)
     End Sub
 
-    Private Sub NumericUpDown1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown1.ValueChanged
-        Timer3.Interval = Convert.ToInt32(NumericUpDown1.Value)
+    Private Sub NumericUpDownOffTime_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDownOffTime.ValueChanged
+        TimerOffTime.Interval = Convert.ToInt32(NumericUpDownOffTime.Value)
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+    Private Sub ButtonGetModelRev_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonGetModelRev.Click
         Dim commands(3) As Byte
         commands(0) = Asc("S")
         commands(1) = &H47
@@ -311,13 +311,13 @@ Public Class Form1_SOLA_SE2
 
             ' Binary text has no leading zeros, so 5 shows as "101".
             s1 = Convert.ToString(rx_byte1, 2)
-            TextBox2.Text = s1
+            TextBoxModelRev.Text = s1
         Catch ex As TimeoutException
             MsgBox(ex.Message)
         End Try
     End Sub
 
-    Private Sub ButtonRead_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonRead.Click
+    Private Sub ButtonTogglePolarity_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonTogglePolarity.Click
         Dim commands1(3), setcommand0(5), setcommand1(5) As Byte
         commands1(0) = Asc("S")
         commands1(1) = &H47
@@ -359,20 +359,20 @@ Public Class Form1_SOLA_SE2
                 Call OpenPort()
                 System.Threading.Thread.Sleep(10)
                 SerialPort1.Write(setcommand0, 0, setcommand0.Length)
-                ButtonRead.Text = "TOGGLE GATE POLARITY=L"
+                ButtonTogglePolarity.Text = "TOGGLE GATE POLARITY=L"
             End If
             If ACK = 0 Then
                 Call OpenPort()
                 System.Threading.Thread.Sleep(10)
                 SerialPort1.Write(setcommand1, 0, setcommand1.Length)
-                ButtonRead.Text = "TOGGLE GATE POLARITY=H"
+                ButtonTogglePolarity.Text = "TOGGLE GATE POLARITY=H"
             End If
         Catch ex As TimeoutException
             MsgBox(ex.Message)
         End Try
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub ButtonDownloadDefault_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonDownloadDefault.Click
         Dim commands(5) As Byte
         commands(0) = Asc("S")
         commands(1) = &H46

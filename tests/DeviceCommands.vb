@@ -6,7 +6,7 @@ Public Class DeviceCommands
     Public Sub TempShowsTheSecondReadingInDegrees()
         Dim mark As Integer = Start()
         Ui(Sub() form.GetTemp.PerformClick())
-        Assert.Equal(CStr(25.5!), Ui(Function() form.TextBox8.Text))
+        Assert.Equal(CStr(25.5!), Ui(Function() form.TextBoxTemp.Text))
         Took(Log0, mark, "TEMP: 25.5 degrees", "TEMP: 25.5 degrees")
     End Sub
 
@@ -17,7 +17,7 @@ Public Class DeviceCommands
         Assert.Equal(mark, Log0.Count)
         Ui(Sub() form.CheckBoxAutoTemp.Checked = True)
         Assert.True(WaitFor(Function() Log0.Since(mark).Length >= 4, 7000))
-        Assert.Equal(CStr(25.5!), Ui(Function() form.TextBox8.Text))
+        Assert.Equal(CStr(25.5!), Ui(Function() form.TextBoxTemp.Text))
     End Sub
 
     <Fact>
@@ -25,11 +25,11 @@ Public Class DeviceCommands
         Start()
         Device0.Silent = True
         Try
-            For Each button As Button In {form.GetTemp, form.Button2, form.ButtonRead}
+            For Each button As Button In {form.GetTemp, form.ButtonGetModelRev, form.ButtonTogglePolarity}
                 form.BeginInvoke(New Action(AddressOf button.PerformClick))
                 Assert.True(CloseMessage(), button.Text)
             Next
-            Assert.Equal("TOGGLE GATE POLARITY=", Ui(Function() form.ButtonRead.Text))
+            Assert.Equal("TOGGLE GATE POLARITY=", Ui(Function() form.ButtonTogglePolarity.Text))
             Ui(Sub() form.CheckBoxAutoTemp.Checked = True)
             Assert.True(CloseMessage(), "AUTO")
             Assert.False(Ui(Function() form.CheckBoxAutoTemp.Checked))
@@ -44,19 +44,19 @@ Public Class DeviceCommands
     <Fact>
     Public Sub GetModelRevShowsTheModelByteInBinary()
         Start()
-        Ui(Sub() form.Button2.PerformClick())
-        Assert.Equal("101", Ui(Function() form.TextBox2.Text))
+        Ui(Sub() form.ButtonGetModelRev.PerformClick())
+        Assert.Equal("101", Ui(Function() form.TextBoxModelRev.Text))
     End Sub
 
     <Fact>
     Public Sub ToggleGatePolarityFlipsTheLevelAndTheLabelOnEachPress()
         Start()
-        Ui(Sub() form.ButtonRead.PerformClick())
+        Ui(Sub() form.ButtonTogglePolarity.PerformClick())
         Assert.True(WaitFor(Function() Device0.Registers(2) = 255))
-        Assert.Equal("TOGGLE GATE POLARITY=H", Ui(Function() form.ButtonRead.Text))
-        Ui(Sub() form.ButtonRead.PerformClick())
+        Assert.Equal("TOGGLE GATE POLARITY=H", Ui(Function() form.ButtonTogglePolarity.Text))
+        Ui(Sub() form.ButtonTogglePolarity.PerformClick())
         Assert.True(WaitFor(Function() Device0.Registers(2) = 0))
-        Assert.Equal("TOGGLE GATE POLARITY=L", Ui(Function() form.ButtonRead.Text))
+        Assert.Equal("TOGGLE GATE POLARITY=L", Ui(Function() form.ButtonTogglePolarity.Text))
     End Sub
 
     <Fact>
@@ -64,7 +64,7 @@ Public Class DeviceCommands
         Dim mark As Integer = Start()
         Ui(Sub()
                form.NumericUpDownGreen.Value = 200
-               form.Button1.PerformClick()
+               form.ButtonDownloadDefault.PerformClick()
            End Sub)
         Took(Log0, mark, "DAC 2 1: 55, intensity 200", "SET register 1 = 55")
     End Sub

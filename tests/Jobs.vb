@@ -85,7 +85,7 @@ Public Class Jobs
         Start()
         Ui(Sub()
                form.NumericUpDownDemoSpeed.Value = 300
-               form.NumericUpDown1.Value = 300
+               form.NumericUpDownOffTime.Value = 300
            End Sub)
         Dim mark As Integer = Settled(Log0)
         Ui(Sub() form.RadioButtonDemoOn.PerformClick())
