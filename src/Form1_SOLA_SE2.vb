@@ -47,10 +47,10 @@ Public Class Form1_SOLA_SE2
         Next
 
         ' Default to last used port (CAT port is OK)
-        Dim preferredPortName As Object = Settings.GetString("ComPort", "Portname", "COM1")
+        Dim preferredPortName As String = Settings.GetString("ComPort", "Portname", "COM1")
         ' If the saved port is absent, the first name from GetPortNames is used. The combo box is
         ' sorted, so that need not be its first entry.
-        Dim portToUse As Object = ports(0)
+        Dim portToUse As String = ports(0)
         For Each s In ports
             If s = preferredPortName Then
                 portToUse = preferredPortName
@@ -87,7 +87,7 @@ Public Class Form1_SOLA_SE2
     Private Sub TrackBarGreen_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrackBarGreen.Scroll
         ' Setting the value raises ValueChanged, which sets the track bar and also sends the DAC.
         ' TrackBar.Value set in code raises no Scroll, so the two handlers do not loop.
-        NumericUpDownGreen.Value = CDec(TrackBarGreen.Value)
+        NumericUpDownGreen.Value = TrackBarGreen.Value
         lleReg.SetDAC(LLEReg_SOLA_SE2.DacColor.dcGreen, LLEReg_SOLA_SE2.DacAddr.dcaCyan, CByte(TrackBarGreen.Value))
     End Sub
     Private Sub NumericUpDownGreen_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDownGreen.ValueChanged
@@ -269,8 +269,6 @@ Public Class Form1_SOLA_SE2
                 CheckBoxAutoTemp.Checked = False
                 MsgBox(ex.Message)
             End Try
-        Else
-
         End If
     End Sub
 
@@ -299,19 +297,17 @@ Public Class Form1_SOLA_SE2
         Call OpenPort()
         SerialPort1.Write(commands, 0, commands.Length)
 
-        Dim ACK, rx_byte1 As Byte
-        Dim s1 As String
+        Dim polarity, rx_byte1 As Byte
 
         Try
             rx_byte1 = SerialPort1.ReadByte
             System.Threading.Thread.Sleep(10)
             ' The second byte is read only to empty the reply; its value is not used.
-            ACK = SerialPort1.ReadByte
+            polarity = SerialPort1.ReadByte
             System.Threading.Thread.Sleep(10)
 
             ' Binary text has no leading zeros, so 5 shows as "101".
-            s1 = Convert.ToString(rx_byte1, 2)
-            TextBoxModelRev.Text = s1
+            TextBoxModelRev.Text = Convert.ToString(rx_byte1, 2)
         Catch ex As TimeoutException
             MsgBox(ex.Message)
         End Try
@@ -341,27 +337,24 @@ Public Class Form1_SOLA_SE2
         Call OpenPort()
         SerialPort1.Write(commands1, 0, commands1.Length)
 
-        Dim ACK, rx_byte1 As Byte
-        Dim s1 As String
+        Dim polarity, rx_byte1 As Byte
 
         Try
             rx_byte1 = SerialPort1.ReadByte
             System.Threading.Thread.Sleep(5)
-            ' This byte only empties the reply; the polarity decision below rests on it.
-            ACK = SerialPort1.ReadByte
+            polarity = SerialPort1.ReadByte
             System.Threading.Thread.Sleep(5)
-            s1 = Convert.ToString(rx_byte1, 2)    ' No longer displaying binary value
 
             ' The second reply byte holds the current polarity. 255 is answered by writing 0, and 0 by
             ' writing &HFF. The button label shows the new level. Any other value changes neither
             ' polarity nor label.
-            If ACK = 255 Then
+            If polarity = 255 Then
                 Call OpenPort()
                 System.Threading.Thread.Sleep(10)
                 SerialPort1.Write(setcommand0, 0, setcommand0.Length)
                 ButtonTogglePolarity.Text = "TOGGLE GATE POLARITY=L"
             End If
-            If ACK = 0 Then
+            If polarity = 0 Then
                 Call OpenPort()
                 System.Threading.Thread.Sleep(10)
                 SerialPort1.Write(setcommand1, 0, setcommand1.Length)
