@@ -1,4 +1,7 @@
-''' <summary>Jobs 8 to 12: the form's own device commands, answered by the stand-in device.</summary>
+''' <summary>
+''' TEMP, AUTO, GET MODEL/REV, TOGGLE GATE POLARITY and DOWNLOAD PRESENT AS DEFAULT: the form's own
+''' device commands, answered by the stand-in device.
+''' </summary>
 Public Class DeviceCommands
     Inherits OnTheLine
 

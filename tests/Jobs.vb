@@ -1,4 +1,7 @@
-''' <summary>Jobs 1 to 7 and 13: each through the form that the program creates, on the stand-in line.</summary>
+''' <summary>
+''' Start, port list, INIT, intensity, MIN/LOW/MID/MAX, ON-OFF, Auto ON/OFF and closing: each through
+''' the form that the program creates, on the stand-in line.
+''' </summary>
 Public Class Jobs
     Inherits OnTheLine
 

@@ -1,4 +1,4 @@
-''' <summary>The rules that the jobs rest on: Settings, the DAC table, the GPIO byte, a closed port.</summary>
+''' <summary>The rules that the form's controls rest on: Settings, the DAC table, the GPIO byte, a closed port.</summary>
 Public Class Rules
     Inherits OnTheLine
 
